@@ -23,6 +23,15 @@ Public Class ConfigurationTests
         Return items.Cast(Of Object)().Select(Function(o) If(TypeOf o Is ConfigItem, CType(o, ConfigItem).Name, CStr(o))).ToArray()
     End Function
 
+    Private Sub AddOneOfTheOtherKinds()
+        Grid.AddSnapCmdItem(New SnapCommandItemConfig With {.Name = "Snap Tolerance"})
+        Grid.AddEditTaskItem("Modify", "Reshape")
+        Grid.AddArcCommandItem("Editor", New ArcCommandItemConfig With {.Name = "Split"})
+        Grid.AddGPTool("Analysis", New GPItemConfig With {.Name = "Buffer"})
+        Grid.AddConstructionTool("Polygon", New ConstructionToolItemConfig With {.Name = "Rectangle"})
+        Grid.StepInfoStyles.Add("Bold")
+    End Sub
+
     <Fact>
     Public Sub DesignContent_IsAddedFoundRemovedAndCleared_ThroughTheControl()
         Grid.ClearAllContent()
@@ -52,12 +61,7 @@ Public Class ConfigurationTests
         Assert.Equal(New String() {"Vertex", "Edge"}, Names(Grid.GetAllSnapAgentCategoryNames()))
         Assert.Equal(3, Grid.GetAllSnapAgents().Count)
 
-        Grid.AddSnapCmdItem(New SnapCommandItemConfig With {.Name = "Snap Tolerance"})
-        Grid.AddEditTaskItem("Modify", "Reshape")
-        Grid.AddArcCommandItem("Editor", New ArcCommandItemConfig With {.Name = "Split"})
-        Grid.AddGPTool("Analysis", New GPItemConfig With {.Name = "Buffer"})
-        Grid.AddConstructionTool("Polygon", New ConstructionToolItemConfig With {.Name = "Rectangle"})
-        Grid.StepInfoStyles.Add("Bold")
+        AddOneOfTheOtherKinds()
         Assert.Equal(New String() {"Reshape"}, Names(Grid.GetEditTasks("Modify")))
         Assert.Equal(New String() {"Split"}, Names(Grid.GetAllCommandItems()))
         Assert.Equal("Buffer", Grid.GetGPItem("Analysis", "Buffer").Name)
@@ -81,12 +85,7 @@ Public Class ConfigurationTests
         Grid.AddCompositeTemplate("Layers", New CompositeTemplateItemConfig With {.Name = "Lot"})
         Grid.AddDataframe(New DataFrameConfig With {.Name = "Empty"})
         Grid.AddSnapAgentItem("Vertex", "End")
-        Grid.AddSnapCmdItem(New SnapCommandItemConfig With {.Name = "Snap Tolerance"})
-        Grid.AddEditTaskItem("Modify", "Reshape")
-        Grid.AddArcCommandItem("Editor", New ArcCommandItemConfig With {.Name = "Split"})
-        Grid.AddGPTool("Analysis", New GPItemConfig With {.Name = "Buffer"})
-        Grid.AddConstructionTool("Polygon", New ConstructionToolItemConfig With {.Name = "Rectangle"})
-        Grid.StepInfoStyles.Add("Bold")
+        AddOneOfTheOtherKinds()
         Dim sFile As String = Path.Combine(mFolder, "made", "config.xml")
         Grid.SaveConfigFile(sFile)
         Dim sSaved As String = File.ReadAllText(sFile)

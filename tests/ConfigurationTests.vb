@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Esri.Apf.Apps.TaskAssistantSDK
 Imports Xunit
@@ -129,7 +128,7 @@ Public Class ConfigurationTests
         Dim sFile As String = NewFile("dropped.xml", "<step_design_configuration version=""1.0""><snap_command name=""Dropped""/></step_design_configuration>")
         Dim data As New DataObject()
         data.SetData(DataFormats.FileDrop, New String() {sFile})
-        GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Grid.PropertyGrid1, New Object() {New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+        RaiseOnGrid("OnDragDrop", New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
         Assert.Equal(New String() {"Dropped"}, Names(Grid.GetAllSnapCmds()))
         Assert.Equal(New String() {"Reshape"}, Names(Grid.GetEditTasks("Modify")))
     End Sub

@@ -127,8 +127,12 @@ Public MustInherit Class GridTest
         Dim item As GridItem = GridItem(sLabel)
         Dim oldValue As Object = item.Value
         item.PropertyDescriptor.SetValue(Grid.SelectedStep, value)
-        GetType(PropertyGrid).GetMethod("OnPropertyValueChanged", BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .Invoke(Grid.PropertyGrid1, New Object() {New PropertyValueChangedEventArgs(item, oldValue)})
+        RaiseOnGrid("OnPropertyValueChanged", New PropertyValueChangedEventArgs(item, oldValue))
+    End Sub
+
+    ''' <summary>Calls the grid's protected On... method, as Windows Forms does for the user.</summary>
+    Protected Sub RaiseOnGrid(ByVal sMethod As String, ByVal e As EventArgs)
+        GetType(PropertyGrid).GetMethod(sMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Grid.PropertyGrid1, New Object() {e})
     End Sub
 
     ''' <summary>Lets the form's timers and messages run for a while.</summary>

@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Esri.Apf.Apps.TaskAssistantSDK
 Imports Xunit
@@ -153,9 +152,9 @@ Public Class StepPropertyGridTests
         Grid.SelectedStep = pStep
         Dim data As New DataObject(StepXml)
         Dim args As New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
-        GetType(Control).GetMethod("OnDragEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Grid.PropertyGrid1, New Object() {args})
+        RaiseOnGrid("OnDragEnter", args)
         Assert.Equal(DragDropEffects.Copy, args.Effect)
-        GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Grid.PropertyGrid1, New Object() {args})
+        RaiseOnGrid("OnDragDrop", args)
         Assert.Equal("Pasted", pStep.Name)
         Assert.Equal(New String() {"All="}, Updates)
     End Sub

@@ -93,12 +93,12 @@ Friend Class PropertyReflection
                     End If
                     If Not (tc Is Nothing) Then
                         'there is a converter of some kind
-                        If tc.CanConvertFrom(PropertyValue.GetType) Then
+                        If PropertyValue IsNot Nothing AndAlso tc.CanConvertFrom(PropertyValue.GetType) Then
                             ' An exception thrown by this conversion or set is not caught here
                             ' and leaves SetValue.
                             propItem.SetValue(mpObject, tc.ConvertFrom(PropertyValue))
                         Else
-                            Log("Can't do the conversion for >" & PropertyValue.ToString() & "<")
+                            Log("Can't do the conversion for >" & Convert.ToString(PropertyValue) & "<")
                         End If
                     Else
                         'nothing to do here, we are done

@@ -437,6 +437,7 @@ Public Class StepPropertyGrid
             dlgAbout.AboutHeaderImage = AboutImage
             dlgAbout.ShowDialog(Me.ParentForm)
 
+            dlgAbout.Dispose()
             dlgAbout = Nothing
             ' ShowDialog is modal, so the image is no longer in use once it returns.
             AboutImage.Dispose()
@@ -651,7 +652,9 @@ Public Class StepPropertyGrid
                     ' The overwrite and refresh run with events suppressed. One "All" update
                     ' follows, and Reset is enabled so the paste can be undone.
                     mbIgnoreEvents = True
-                    SelectedStep.PopulateFromWorkflowXmlNode(CType(StepInfoNode, Xml.XmlNode))
+                    ' The step is read whole first, so a value that can't be read leaves the
+                    ' selected step as it was.
+                    SelectedStep.CopyStepInfo(New StepInfo(CType(StepInfoNode, Xml.XmlNode)))
                     PropertyGrid1.Refresh()
                     mbIgnoreEvents = False
                     OnUpdateStep(New StepPropertyEventArgs(SelectedStep, "All", Nothing))
@@ -664,7 +667,14 @@ Public Class StepPropertyGrid
             Me.Update()
 
         Catch ex As Exception
+            LogException("PasteStep: no step made on " & sOperation & ": ", ex)
+            If sOperation.ToLower.StartsWith("copy") Then
+                MsgBox(My.Resources.sStepCopyError, MsgBoxStyle.Exclamation, My.Resources.sStepCopyErrorCaption)
+            Else
+                MsgBox(My.Resources.sStepPasteError, MsgBoxStyle.Exclamation, My.Resources.sStepPasteErrorCaption)
+            End If
         Finally
+            mbIgnoreEvents = False
             ReadXMLDoc = Nothing
         End Try
     End Sub
@@ -886,10 +896,8 @@ Public Class StepPropertyGrid
         ' write the XML file
         Dim iConfigWriter As New ConfigFileWriter()
         Try
-            ' This writes to the cached field, not to LocalUserConfigFile. The field is filled
-            ' only once that property has been read, which LoadConfigFileOnStartup does only when
-            ' the default file was not loaded.
-            iConfigWriter.WriteFile(msUserConfigFile)
+            ' The user's own file is written even when the default file was loaded on start.
+            iConfigWriter.WriteFile(Me.LocalUserConfigFile)
         Catch ex As Exception
             ' A failed write is only logged, since the control is going away.
             LogException("Exception writing config file '" & msUserConfigFile & "' :", ex)

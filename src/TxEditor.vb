@@ -263,7 +263,7 @@ Friend Class TxEditor
 
                 'Send the form observers an event that a change was made (OnEndTransaction)
                 'The old task is the original task
-                OnEndStepEdit(New StepEditEventArgs(pStepInfo, pStepInfo, bSaveChanges))
+                OnEndStepEdit(New StepEditEventArgs(pOldStepInfo, pStepInfo, bSaveChanges))
             End If
 
             'Clear the contents of the transaction stack

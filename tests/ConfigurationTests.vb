@@ -154,6 +154,8 @@ Public Class StartupTests
     Public Sub OnStart_TheDefaultFileIsLoadedElseTheUsersFile_WhichIsWrittenWhenTheControlGoesAway()
         Dim cfg As StepConfiguration = StepConfiguration.Instance
         Dim sDefault As String = StepDesignConfig.Instance.DefaultConfigFile
+        Dim sUserFile As String = New StepPropertyGrid().LocalUserConfigFile
+        File.Delete(sUserFile)
         cfg.ClearAllContent()
         cfg.AddSnapCmdItem(New SnapCommandItemConfig With {.Name = "From the default file"})
         Call New ConfigFileWriter().WriteFile(sDefault)
@@ -163,10 +165,9 @@ Public Class StartupTests
         Finally
             File.Delete(sDefault)
         End Try
+        Assert.Contains("From the default file", File.ReadAllText(sUserFile))
 
-        Dim sUserFile As String = Nothing
         WithNewGrid(Sub(g)
-                        sUserFile = g.LocalUserConfigFile
                         g.ClearAllContent()
                         g.AddSnapCmdItem(New SnapCommandItemConfig With {.Name = "The user's"})
                     End Sub)

@@ -32,6 +32,8 @@ Public Class DialogAnswerer
     Implements IDisposable
 
     Public ReadOnly Dialogs As New List(Of Form)
+    ''' <summary>Called with each dialog while it is shown, before it is answered.</summary>
+    Public OnDialog As Action(Of Form)
     Private ReadOnly mAnswer As DialogResult
     Private WithEvents mTimer As New Timer() With {.Interval = 50}
 
@@ -44,6 +46,7 @@ Public Class DialogAnswerer
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Modal AndAlso f.DialogResult = DialogResult.None Then
                 Dialogs.Add(f)
+                If OnDialog IsNot Nothing Then OnDialog(f)
                 f.DialogResult = mAnswer
             End If
         Next

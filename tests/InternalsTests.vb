@@ -58,7 +58,7 @@ Public Class TxEditorTests
         Assert.True(mEditor.SaveChanges(mStep, False))
         Assert.Equal("Three", mStep.Name)
         Assert.False(mEditor.StepIsDirty)
-        Assert.Equal(New String() {"Two > One False", "Three > Three True"}, ends)
+        Assert.Equal(New String() {"Two > One False", "One > Three True"}, ends)
     End Sub
 
 End Class
@@ -81,6 +81,8 @@ Public Class PropertyReflectionTests
         Assert.False(reflection.SetValue("UsingClassicSnapping", "True"))
         Assert.True(pStep.UsingClassicSnapping)
         Assert.False(reflection.SetValue("LastEditLabel", "x"))
+        ' Nothing given to a setter that refuses it is reported as not set.
+        Assert.False(New PropertyReflection(New Windows.Forms.Timer()).SetValue("Interval", Nothing))
 
         Dim pCopy As New StepInfo()
         Dim results As Specialized.NameValueCollection = New PropertyReflection(pCopy).SetValues(reflection.GetPropertyValues())

@@ -75,7 +75,7 @@ Public Class StepPropertyGridTests
     End Sub
 
     <Fact>
-    Public Sub Paste_OfBadXmlOrXmlWithoutAStep_GivesItsMessage_AndLeavesTheStep()
+    Public Sub Paste_OfBadXmlXmlWithoutAStepOrABadValue_GivesItsMessage_AndLeavesTheStep()
         Dim pTarget As StepInfo = ChildStep("Target")
         Grid.SelectedStep = pTarget
         Using answerer As New DialogAnswerer(DialogResult.OK)
@@ -83,10 +83,14 @@ Public Class StepPropertyGridTests
             Grid.mnuPasteStep.PerformClick()
             Clipboard.SetText(StepInfoGlobal.sHEADER & StepInfoGlobal.sFOOTER)
             Grid.mnuPasteStep.PerformClick()
-            Assert.Equal(New String() {"Paste Step Error", "Paste Step Properties"}, answerer.Captions())
+            Clipboard.SetText(StepXml.Replace("</name>", "</name><using_edit_templates>yes</using_edit_templates>"))
+            Grid.mnuPasteStep.PerformClick()
+            Assert.Equal(New String() {"Paste Step Error", "Paste Step Properties", "Paste Step Error"}, answerer.Captions())
         End Using
         Assert.Equal("Target", pTarget.Name)
         Assert.Empty(Updates)
+        EditInGrid("Name", "Two")
+        Assert.Equal(New String() {"Name=Two"}, Updates)
     End Sub
 
     <Fact>
@@ -161,13 +165,14 @@ Public Class StepPropertyGridTests
 
     <Fact>
     Public Sub About_ShowsTheDialogWithVersionBuildAndImage()
-        Using answerer As New DialogAnswerer(DialogResult.OK)
+        Dim image As Drawing.Image = Nothing
+        Using answerer As New DialogAnswerer(DialogResult.OK) With {.OnDialog = Sub(f) image = CType(f, Esri.Apf.Windows.BaseAboutDialog).AboutHeaderImage}
             Grid.mnuAboutSD.PerformClick()
             Dim about As Esri.Apf.Windows.BaseAboutDialog = CType(answerer.Dialogs.Single(), Esri.Apf.Windows.BaseAboutDialog)
             Dim version As Version = GetType(StepPropertyGrid).Assembly.GetName().Version
             Assert.Equal("Step Designer " & version.ToString(2), about.AboutTitle)
             Assert.EndsWith("Build " & version.Build, about.AboutApplicationName)
-            Assert.NotNull(about.AboutHeaderImage)
+            Assert.NotNull(image)
         End Using
     End Sub
 

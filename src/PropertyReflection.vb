@@ -39,7 +39,7 @@ Friend Class PropertyReflection
         Dim geoTypeConv As ComponentModel.TypeConverter = _
             ComponentModel.TypeDescriptor.GetConverter(PropertyValue)
         If geoTypeConv.CanConvertTo(GetType(String)) Then
-            Return CType(geoTypeConv.ConvertToString(PropertyValue), String)
+            Return geoTypeConv.ConvertToString(PropertyValue)
         End If
 
         'ok, just use tostring

@@ -105,9 +105,8 @@ Public Class StepPropertyGrid
 
             If Not Value Is Nothing Then
                 '----------------------------
-                Dim bIsEditTemplateStepInfo As Boolean = True
                 Dim attribCollectionGroups As AttributeCollection
-                Dim stepInfoObj As StepInfo = CType(Value, StepInfo)
+                Dim stepInfoObj As StepInfo = Value
                 Dim bUsingEditTemplates As Boolean = True
                 If Not (Me.mHost Is Nothing) Then
                     bUsingEditTemplates = Me.mHost.UsingEditTemplates()
@@ -124,7 +123,6 @@ Public Class StepPropertyGrid
                     a(0) = New AlwaysVisibleAttribute()
                     attribCollectionGroups = New AttributeCollection(a)
                 Else
-                    bIsEditTemplateStepInfo = bUsingEditTemplates
                     If bUsingEditTemplates Then
                         Dim a(0) As System.Attribute
                         a(0) = New TemplateEditingAttribute()
@@ -145,7 +143,7 @@ Public Class StepPropertyGrid
 
 
                 'Create a copy of the object to save for reset below'
-                mpResetStep = New StepInfo(CType(Value, StepInfo))
+                mpResetStep = New StepInfo(Value)
 
                 ' Refresh runs with events suppressed so that redrawing is not reported as an
                 ' edit.
@@ -161,7 +159,7 @@ Public Class StepPropertyGrid
 
                 ' OnAfterSelectedStepInfo also sets mpCurrentStep, which connects the
                 ' BeforeEditingItem handler to the new step.
-                OnAfterSelectedStepInfo(New StepEventArgs(CType(Value, StepInfo)))
+                OnAfterSelectedStepInfo(New StepEventArgs(Value))
             Else
                 ' No After event is raised when Nothing is selected, and mpCurrentStep keeps the
                 ' step it held before.
@@ -452,11 +450,11 @@ Public Class StepPropertyGrid
     Private Sub AddNewStep()
         Dim stepStep As StepInfo
         'Increment the step name to create an unique name
-        Dim sName As String = String.Format(My.Resources.sStepNum, CType(CStr(miNewStepCounter), String))
+        Dim sName As String = String.Format(My.Resources.sStepNum, CStr(miNewStepCounter))
         stepStep = New StepInfo(sName)
         ' NewStep is raised before the step is selected, so handlers can place the step before
         ' BeforeSelectedStepInfo and AfterSelectedStepInfo fire for it.
-        OnNewStep(New StepEventArgs(CType(stepStep, StepInfo)))
+        OnNewStep(New StepEventArgs(stepStep))
         SelectedStep = stepStep
         miNewStepCounter = miNewStepCounter + 1
     End Sub
@@ -482,8 +480,8 @@ Public Class StepPropertyGrid
         StepInfoEdited = New StepInfo(SelectedStep)
         ' This restores the snapshot taken when the step was selected, not the state after the
         ' last paste or clear.
-        SelectedStep.CopyStepInfo(CType(mpResetStep, IStepInfoWorkflow))
-        OnResetStepEdits(New StepEditEventArgs(CType(StepInfoEdited, StepInfo), CType(SelectedStep, StepInfo), True))
+        SelectedStep.CopyStepInfo(mpResetStep)
+        OnResetStepEdits(New StepEditEventArgs(StepInfoEdited, SelectedStep, True))
         EnableStepEditMenuItems(False)
         PropertyGrid1.Refresh()
         Me.Invalidate(True)
@@ -572,11 +570,9 @@ Public Class StepPropertyGrid
         If PropertyGrid1.SelectedObject Is Nothing Then
             Exit Sub
         End If
-        Dim obj As Object
-        obj = WriteStepToString(CType(SelectedStep, StepInfo))
         ' SetDataObject without the copy flag puts the XML string on the clipboard, but it does
         ' not stay there after the application exits.
-        Clipboard.SetDataObject(obj)
+        Clipboard.SetDataObject(WriteStepToString(SelectedStep))
     End Sub
 
     Protected Sub PasteStep(ByVal bMakeNew As Boolean)
@@ -632,16 +628,15 @@ Public Class StepPropertyGrid
                 Else
                     sMsgCaption = My.Resources.sStepPasteCaption
                 End If
-                ' The two styles are OR-ed, 1 Or 2 = 3, which is the YesNoCancel value, so the box
-                ' shows Yes, No and Cancel, and only Yes goes on.
-                result = MsgBox(sMsg, MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question, sMsgCaption)
+                ' The box shows Yes, No and Cancel, and only Yes goes on.
+                result = MsgBox(sMsg, MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, sMsgCaption)
                 If result <> MsgBoxResult.Yes Then
                     Exit Sub
                 End If
                 If Not StepInfoNode Is Nothing Then
                     ' The new step raises NewStep and is then selected, just like AddNewStep.
-                    StepInfoNew = New StepInfo(CType(StepInfoNode, Xml.XmlNode))
-                    OnNewStep(New StepEventArgs(CType(StepInfoNew, StepInfo)))
+                    StepInfoNew = New StepInfo(StepInfoNode)
+                    OnNewStep(New StepEventArgs(StepInfoNew))
                     SelectedStep = StepInfoNew
                 Else
                     MsgBox(My.Resources.sStepPasteError2, MsgBoxStyle.Exclamation, My.Resources.sStepPasteCaption2)
@@ -654,7 +649,7 @@ Public Class StepPropertyGrid
                     mbIgnoreEvents = True
                     ' The step is read whole first, so a value that can't be read leaves the
                     ' selected step as it was.
-                    SelectedStep.CopyStepInfo(New StepInfo(CType(StepInfoNode, Xml.XmlNode)))
+                    SelectedStep.CopyStepInfo(New StepInfo(StepInfoNode))
                     PropertyGrid1.Refresh()
                     mbIgnoreEvents = False
                     OnUpdateStep(New StepPropertyEventArgs(SelectedStep, "All", Nothing))

@@ -36,10 +36,10 @@ Friend Class PropertyReflection
         Next
 
         'if we got this far, then use the converter of the value's own type
-        Dim geoTypeConv As ComponentModel.TypeConverter = _
+        Dim valueTypeConv As ComponentModel.TypeConverter = _
             ComponentModel.TypeDescriptor.GetConverter(PropertyValue)
-        If geoTypeConv.CanConvertTo(GetType(String)) Then
-            Return geoTypeConv.ConvertToString(PropertyValue)
+        If valueTypeConv.CanConvertTo(GetType(String)) Then
+            Return valueTypeConv.ConvertToString(PropertyValue)
         End If
 
         'ok, just use tostring

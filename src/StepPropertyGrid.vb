@@ -771,16 +771,16 @@ Public Class StepPropertyGrid
         ' path, a refused file and an exception.
         OpenConfigFile = False
 
-        Dim SD As String
+        Dim sDialogTitle As String
         If bAppend Then
-            SD = My.Resources.sConfigFileAppendMsg
+            sDialogTitle = My.Resources.sConfigFileAppendMsg
         Else
-            SD = My.Resources.sConfigFileOpenMsg
+            sDialogTitle = My.Resources.sConfigFileOpenMsg
         End If
 
         ' An empty path always opens the file dialog. An existing path is read with no dialog.
         If sConfigFile.Length = 0 Then
-            sConfigFile = CommonDlgSupport.OpenFile(Me.ParentForm, SD, CommonDlgSupport.XMLFILEFILTER)
+            sConfigFile = CommonDlgSupport.OpenFile(Me.ParentForm, sDialogTitle, CommonDlgSupport.XMLFILEFILTER)
         ElseIf Not System.IO.File.Exists(sConfigFile) Then
             Dim msg As String
             Dim response As MsgBoxResult
@@ -792,7 +792,7 @@ Public Class StepPropertyGrid
             If response <> MsgBoxResult.Yes Then
                 Exit Function
             End If
-            sConfigFile = CommonDlgSupport.OpenFile(Me.ParentForm, SD, CommonDlgSupport.XMLFILEFILTER)
+            sConfigFile = CommonDlgSupport.OpenFile(Me.ParentForm, sDialogTitle, CommonDlgSupport.XMLFILEFILTER)
         End If
         ' An empty path here means nothing was chosen, and nothing is read.
         If sConfigFile.Length > 0 Then

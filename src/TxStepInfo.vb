@@ -8,13 +8,13 @@ Friend Class TxStepInfo
 
     Friend Sub New(ByVal sLabel As String, ByVal pStepInfo As StepInfo)
         msLabel = sLabel
-        mpMember = pStepInfo
+        mpStepInfo = pStepInfo
     End Sub
 
     Friend Sub New(ByVal pStepInfo As StepInfo)
         ' For example, a LastEditLabel of "Name" gives the label "Change Name".
         msLabel = "Change " & pStepInfo.LastEditLabel
-        mpMember = pStepInfo
+        mpStepInfo = pStepInfo
     End Sub
 
     Friend ReadOnly Property Label() As String
@@ -25,11 +25,11 @@ Friend Class TxStepInfo
 
     Friend ReadOnly Property StepInfo() As StepInfo
         Get
-            Return mpMember
+            Return mpStepInfo
         End Get
     End Property
 
     Private msLabel As String
-    Private mpMember As StepInfo
+    Private mpStepInfo As StepInfo
 
 End Class
